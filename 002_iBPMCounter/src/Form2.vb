@@ -1,4 +1,5 @@
 Imports System.Text
+Imports System.Runtime.InteropServices
 
 ''' <summary>
 ''' Optional feedback details dialog; it fills its fields from an INI file beside the program on
@@ -26,8 +27,8 @@ Public Class Form2
     ByVal lpReturnedString As StringBuilder, _
     ByVal nSize As Int32, ByVal lpFileName As String) As Int32
 
-    Public Declare Function WritePrivateProfileString Lib "KERNEL32.DLL" (ByVal lpAppName As String, _
-    ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Int32
+    Public Declare Function WritePrivateProfileString Lib "KERNEL32.DLL" (<MarshalAs(UnmanagedType.LPStr)> ByVal lpAppName As String, _
+    <MarshalAs(UnmanagedType.LPStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpString As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpFileName As String) As Int32
 
     Public Declare Auto Function GetPrivateProfileInt Lib "KERNEL32.DLL" (ByVal lpAppName As String, _
     ByVal lpKeyName As String, ByVal nDefault As Int32, ByVal lpFileName As String) As Int32
