@@ -277,6 +277,7 @@ Public Class Form1
     End Sub
     Private Sub 終了ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 終了ToolStripMenuItem.Click
         SystemTrayIcon.Visible = False
+        RemoveHandler MyBase.Closing, AddressOf Form1_Closing
         Application.Exit()
     End Sub
 
