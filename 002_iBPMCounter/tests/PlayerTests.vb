@@ -25,6 +25,21 @@ Public Class PlayerTests
     End Sub
 
     <Fact>
+    Public Sub PlayStopTogglesThePlayer()
+        PlayerLibrary.Create("Song A" & vbTab & "Artist A" & vbTab & "Album A" & vbTab & "0" & vbTab & "Pop")
+        Dim printed As New StringWriter()
+        Dim before As TextWriter = Console.Out
+        Console.SetOut(printed)
+        Using form As New Form1()
+            form.Show()
+            form.BtnPlay.PerformClick()
+            form.BtnPlay.PerformClick()
+        End Using
+        Console.SetOut(before)
+        Assert.Equal({"Play: Artist A - Song A", "Stop: Artist A - Song A", ""}, printed.ToString().Split(Environment.NewLine))
+    End Sub
+
+    <Fact>
     Public Sub BpmSetWithNoCurrentTrackChangesNothing()
         Dim library As String = PlayerLibrary.Create()
         Using form As New Form1()
