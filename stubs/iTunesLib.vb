@@ -93,33 +93,24 @@ Namespace iTunesLib
     ' A track of the library file; the properties that the file does not hold take plain values.
     Public Class IITTrack
         Private ReadOnly file As String
-        Private ReadOnly line As Integer
         Private ReadOnly fields() As String
+        Public ReadOnly Name, Artist, Album, Genre As String
+        Public ReadOnly trackID, TrackDatabaseID As Integer
+        Public ReadOnly PlayedCount, BitRate, Rating, SampleRate, sourceID As Integer
+        Public ReadOnly DateAdded As Date
+        Public ReadOnly KindAsString As String = ""
 
         Friend Sub New(ByVal file As String, ByVal line As Integer, ByVal fields() As String)
             ReDim Preserve fields(4)
             Me.file = file
-            Me.line = line
             Me.fields = fields
+            Name = fields(0)
+            Artist = fields(1)
+            Album = fields(2)
+            Genre = fields(4)
+            trackID = line + 1
+            TrackDatabaseID = line + 1
         End Sub
-
-        Public ReadOnly Property Name() As String
-            Get
-                Return fields(0)
-            End Get
-        End Property
-
-        Public ReadOnly Property Artist() As String
-            Get
-                Return fields(1)
-            End Get
-        End Property
-
-        Public ReadOnly Property Album() As String
-            Get
-                Return fields(2)
-            End Get
-        End Property
 
         ' Setting it writes the library file back, so the change outlives the program.
         Public Property BPM() As Integer
@@ -129,36 +120,10 @@ Namespace iTunesLib
             Set(ByVal value As Integer)
                 fields(3) = CStr(value)
                 Dim lines() As String = IO.File.ReadAllLines(file)
-                lines(line) = String.Join(ControlChars.Tab, fields)
+                lines(trackID - 1) = String.Join(ControlChars.Tab, fields)
                 IO.File.WriteAllLines(file, lines)
             End Set
         End Property
-
-        Public ReadOnly Property Genre() As String
-            Get
-                Return fields(4)
-            End Get
-        End Property
-
-        Public ReadOnly Property trackID() As Integer
-            Get
-                Return line + 1
-            End Get
-        End Property
-
-        Public ReadOnly Property TrackDatabaseID() As Integer
-            Get
-                Return line + 1
-            End Get
-        End Property
-
-        Public ReadOnly PlayedCount As Integer = 0
-        Public ReadOnly DateAdded As Date = Date.MinValue
-        Public ReadOnly BitRate As Integer = 0
-        Public ReadOnly KindAsString As String = ""
-        Public ReadOnly Rating As Integer = 0
-        Public ReadOnly SampleRate As Integer = 0
-        Public ReadOnly sourceID As Integer = 0
     End Class
 
 End Namespace
