@@ -27,6 +27,8 @@ Public Class Form2
     ByVal lpReturnedString As StringBuilder, _
     ByVal nSize As Int32, ByVal lpFileName As String) As Int32
 
+    ' The strings go in as plain strings: handed by reference, Mono would read a Japanese one back
+    ' with too few bytes and throw.
     Public Declare Function WritePrivateProfileString Lib "KERNEL32.DLL" (<MarshalAs(UnmanagedType.LPStr)> ByVal lpAppName As String, _
     <MarshalAs(UnmanagedType.LPStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpString As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpFileName As String) As Int32
 
