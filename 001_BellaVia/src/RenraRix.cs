@@ -35,8 +35,9 @@ namespace BellaVia
 	{
 		/// <summary>
 		/// Unadvises every sink from the connection point by its cookie and releases the point;
-		/// where Init never ran there is nothing to release.
+		/// where Init never ran there is nothing to release. Dispose calls it by this name.
 		/// </summary>
+#pragma warning disable CS0465
 		public void Finalize()
 		{
 			if (this.m_ConnectionPoint == null)
