@@ -40,10 +40,7 @@ Namespace Finisar.SQLite
             Me.command = command
         End Sub
 
-        Public Property CommandText() As String
-            Get
-                Return command.CommandText
-            End Get
+        Public WriteOnly Property CommandText() As String
             Set(ByVal value As String)
                 command.CommandText = value
             End Set
