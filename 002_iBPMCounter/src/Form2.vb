@@ -118,13 +118,17 @@ Public Class Form2
         sb.Capacity = 256
 
         myLeft = GetPrivateProfileInt("Person", "Text", 0, iniFileName)
-        ' GetPrivateProfileInt returns the default 0 when a key is absent or not numeric, so these
-        ' fields then show "0".
-        StrPostMain = GetPrivateProfileInt("Person", "PostMain", 0, iniFileName)
-        StrPostSub = GetPrivateProfileInt("Person", "PostSub", 0, iniFileName)
-        StrYear = GetPrivateProfileInt("Person", "Year", 0, iniFileName)
-        StrMonth = GetPrivateProfileInt("Person", "Month", 0, iniFileName)
-        StrDay = GetPrivateProfileInt("Person", "Day", 0, iniFileName)
+        ' These are read as text, so leading zeros stay; an absent key gives the default "0".
+        lng = GetPrivateProfileString("Person", "PostMain", "0", sb, sb.Capacity, iniFileName)
+        StrPostMain = sb.ToString()
+        lng = GetPrivateProfileString("Person", "PostSub", "0", sb, sb.Capacity, iniFileName)
+        StrPostSub = sb.ToString()
+        lng = GetPrivateProfileString("Person", "Year", "0", sb, sb.Capacity, iniFileName)
+        StrYear = sb.ToString()
+        lng = GetPrivateProfileString("Person", "Month", "0", sb, sb.Capacity, iniFileName)
+        StrMonth = sb.ToString()
+        lng = GetPrivateProfileString("Person", "Day", "0", sb, sb.Capacity, iniFileName)
+        StrDay = sb.ToString()
         myHeight = GetPrivateProfileInt("System", "Ver", 0, iniFileName)
 
 

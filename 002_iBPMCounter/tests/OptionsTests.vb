@@ -9,12 +9,13 @@ Public Class OptionsTests
 
     <Fact>
     Public Sub LoadShowsTheIniValuesAndOkWritesThemBack()
-        File.WriteAllLines(iniFile, {"[Person]", "MyName=Taro", "PostMain=123", "PostSub=4567", _
-            "Year=1990", "Month=7", "Day=15", "sex=Female"})
+        File.WriteAllLines(iniFile, {"[Person]", "MyName=Taro", "PostMain=060", "PostSub=0001", _
+            "Year=1990", "Month=07", "Day=15", "sex=Female"})
         Using form As New Form2()
             form.Show()
             Assert.Equal("Taro", form.TxtMyName.Text)
-            Assert.Equal("4567", form.TxtPostSub.Text)
+            Assert.Equal("060", form.TxtPostMain.Text)
+            Assert.Equal("0001", form.TxtPostSub.Text)
             Assert.Equal("1990", form.TxtYear.Text)
             Assert.Equal("Female", form.CmbSex.Text)
             form.TxtDay.Text = "16"
@@ -23,7 +24,7 @@ Public Class OptionsTests
         Dim saved() As String = File.ReadAllLines(iniFile)
         Assert.Contains("MyName=Taro", saved)
         Assert.Contains("Day=16", saved)
-        Assert.Contains("Month=7", saved)
+        Assert.Contains("Month=07", saved)
     End Sub
 
     <Fact>
