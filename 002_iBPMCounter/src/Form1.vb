@@ -18,8 +18,8 @@ Public Class Form1
         Dim intSec As Integer
         Dim timeStart As Date
     End Structure
-    Declare Function timeGetTime Lib "winmm.dll" () As Long
-    Declare Function GetTickCount Lib "kernel32" Alias "GetTickCount" () As Long
+    Declare Function timeGetTime Lib "winmm.dll" () As UInteger
+    Declare Function GetTickCount Lib "kernel32" Alias "GetTickCount" () As UInteger
     Public WithEvents app As New iTunesLib.iTunesApp
     Private CheckId As Integer
     Private BpmId As Integer
