@@ -353,6 +353,8 @@ Public Class Form1
 
         End If
 
+        'tempフォルダがなければ作成する（'/' はWindowsでもMonoのIOMAPでも同じフォルダを指す）
+        System.IO.Directory.CreateDirectory("C:/temp")
         If System.IO.File.Exists(WavFile1) Then
             System.IO.File.Copy(WavFile1, destBackup, True)
         Else
@@ -474,8 +476,8 @@ Public Class Form1
                 End If
             End If
 
-            '現在の処理状況（進行度）を計算し、ProgressBarに反映する
-            Dim intPer As Integer = CInt(i * 100 / iTrackCount)
+            '現在の処理状況（進行度）を計算し、ProgressBarに反映する（0曲なら0%）
+            Dim intPer As Integer = CInt(i * 100 / Math.Max(iTrackCount, 1))
             TxtReleaseDate.Visible = True
             TxtReleaseDate.Text = i & "/" & iTrackCount & "件"
             ProgressBar1.Value = intPer

@@ -21,13 +21,13 @@ Public Class PacemakerImportTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub ImportSetsTheMatchingBpmsAndUploadsTheCsv()
+    ' Runs the import from a new working folder with no C:/temp, over a music.db of the given
+    ' tracks (artist, title, album, BPM), with the FTP stand-in running; returns the working folder.
+    Private Shared Function Import(ByVal ParamArray tracks()() As Object) As String
         Dim home As String = Directory.GetCurrentDirectory()
         Dim work As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Dim musicDb As String = "C:/Users/" & Environment.UserName & "/AppData/Roaming/Tonium/Pacemaker/music.db"
         Directory.CreateDirectory(Path.Combine(work, Path.GetDirectoryName(musicDb)))
-        Directory.CreateDirectory(Path.Combine(work, "C:/temp"))
         ' File.Exists reads no MONO_IOMAP, so the file is linked under the name that Windows writes too.
         Process.Start(New ProcessStartInfo("ln", "-s '" & musicDb & "' '" & musicDb.Replace("/", "\") & "'") _
             With {.UseShellExecute = False, .WorkingDirectory = work}).WaitForExit()
@@ -36,16 +36,13 @@ Public Class PacemakerImportTests
             Using create As New SqliteCommand("CREATE TABLE tracks (" & String.Join(", ", Enumerable.Range(0, 24).Select(Function(n) "c" & n)) & ")", conn)
                 create.ExecuteNonQuery()
             End Using
-            AddTrack(conn, "浜田", "夏の歌", "海", 128)
-            AddTrack(conn, "the band", "Night", "Live", 96)
+            For Each track() As Object In tracks
+                AddTrack(conn, track(0), track(1), track(2), track(3))
+            Next
         End Using
-        Dim library As String = PlayerLibrary.Create("夏の歌" & vbTab & "浜田" & vbTab & "海" & vbTab & "0" & vbTab & "Pop", _
-            "Night" & vbTab & "The Band" & vbTab & "Live" & vbTab & "0" & vbTab & "Rock", _
-            "Day" & vbTab & "The Band" & vbTab & "Live" & vbTab & "77" & vbTab & "Rock")
 
-        Dim ftpRoot As String = Path.Combine(work, "ftp")
         Dim server As Process = Process.Start(New ProcessStartInfo("sh", _
-            """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ftp-server.sh") & """ """ & ftpRoot & """") With {.UseShellExecute = False})
+            """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ftp-server.sh") & """ """ & Path.Combine(work, "ftp") & """") With {.UseShellExecute = False})
         Try
             For attempt As Integer = 1 To 50
                 Try
@@ -65,13 +62,35 @@ Public Class PacemakerImportTests
             Directory.SetCurrentDirectory(home)
             server.Kill()
         End Try
+        Return work
+    End Function
+
+    Private Shared Function UploadedCsv(ByVal work As String) As String()
+        Return File.ReadAllLines(Path.Combine(work, "ftp", "www", "share", "Upload", _
+            Environment.MachineName & Environment.UserName & "Library.csv"), Encoding.GetEncoding("Shift-JIS"))
+    End Function
+
+    <Fact>
+    Public Sub ImportSetsTheMatchingBpmsAndUploadsTheCsv()
+        Dim library As String = PlayerLibrary.Create("夏の歌" & vbTab & "浜田" & vbTab & "海" & vbTab & "0" & vbTab & "Pop", _
+            "Night" & vbTab & "The Band" & vbTab & "Live" & vbTab & "0" & vbTab & "Rock", _
+            "Day" & vbTab & "The Band" & vbTab & "Live" & vbTab & "77" & vbTab & "Rock")
+        Dim work As String = Import({"浜田", "夏の歌", "海", 128}, {"the band", "Night", "Live", 96})
 
         Assert.Equal({"128", "96", "77"}, File.ReadAllLines(library).Select(Function(line) line.Split(vbTab)(3)))
-        Dim csv() As String = File.ReadAllLines(Path.Combine(ftpRoot, "www", "share", "Upload", _
-            Environment.MachineName & Environment.UserName & "Library.csv"), Encoding.GetEncoding("Shift-JIS"))
+        Dim csv() As String = UploadedCsv(work)
         Assert.Equal(2, csv.Length)
         Assert.StartsWith("浜田, 夏の歌, 海, 128, Pop, ", csv(0))
         Assert.StartsWith("The Band, Night, Live, 96, Rock, ", csv(1))
+        Directory.Delete(work, True)
+    End Sub
+
+    <Fact>
+    Public Sub ImportOfAnEmptyTracksTableUploadsAnEmptyCsv()
+        PlayerLibrary.Create("Night" & vbTab & "The Band" & vbTab & "Live" & vbTab & "0" & vbTab & "Rock")
+        Dim work As String = Import()
+
+        Assert.Empty(UploadedCsv(work))
         Directory.Delete(work, True)
     End Sub
 
