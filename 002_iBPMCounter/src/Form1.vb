@@ -391,6 +391,7 @@ Public Class Form1
                 MsgBox("この機能は25,000曲までの対応となっています。" & vbLf & "大変申し訳ありませんがプレイリストで25,000曲以内にソートしてご利用ください。")
                 ProgressBar1.Visible = False
                 PictPacemaker.Enabled = True
+                conn.Close()
                 Exit Sub
             End If
 
@@ -411,6 +412,7 @@ Public Class Form1
 
                     ProgressBar1.Visible = False
                     PictPacemaker.Enabled = True
+                    conn.Close()
 
                     Exit Sub
             End Select
