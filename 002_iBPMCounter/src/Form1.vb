@@ -501,8 +501,9 @@ Public Class Form1
 
         System.IO.File.WriteAllText(CsvFile, MyCsvString, enc)
         WC = New System.Net.WebClient()
-        StrFTPFile = "ftp://ftp-user@upload.bpm-share.example/www/share/Upload/" & StrComputerName & UserName & plName & ".csv"
-        WC.Credentials = New System.Net.NetworkCredential("ftp-user", "YOUR_FTP_PASSWORD")
+        StrFTPFile = "ftp://upload.bpm-share.example/www/share/Upload/" & StrComputerName & UserName & plName & ".csv"
+        'FTPのユーザーとパスワードはApp.configのappSettingsから読む
+        WC.Credentials = New System.Net.NetworkCredential(System.Configuration.ConfigurationManager.AppSettings("FtpUser"), System.Configuration.ConfigurationManager.AppSettings("FtpPassword"))
         WC.UploadFile(StrFTPFile, CsvFile)
 
         'データ開放
