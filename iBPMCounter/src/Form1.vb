@@ -186,20 +186,20 @@ Public Class Form1
 
     Private Sub fTimeCount()
         '動作環境により変動するデータ型に注意
-        Static a As Long
+        Static lngTapStart As Long
         '変数の静的宣言
-        If a = 0 Then
-            '計測開始まだならaに開始時刻を代入
-            a = timeGetTime()
+        If lngTapStart = 0 Then
+            '計測開始まだならlngTapStartに開始時刻を代入
+            lngTapStart = timeGetTime()
         Else
             If BpmId = 4 Then
-                Bpm(4) = 60 / ((timeGetTime() - a) / 1000)
+                Bpm(4) = 60 / ((timeGetTime() - lngTapStart) / 1000)
                 AvBpm = (Bpm(1) + Bpm(2) + Bpm(3) + Bpm(4)) / 4
                 BpmId = 0
             Else
-                '計測中なら現在のタイマー値からaを減じて
+                '計測中なら現在のタイマー値からlngTapStartを減じて
                 '1分あたりの拍数を計算
-                Bpm(BpmId) = 60 / ((timeGetTime() - a) / 1000)
+                Bpm(BpmId) = 60 / ((timeGetTime() - lngTapStart) / 1000)
 
                 If Bpm(BpmId) < 60 Then
                     Bpm(BpmId) = 60
@@ -220,7 +220,7 @@ Public Class Form1
             TxtTimeCount = AvBpm
             BpmId = BpmId + 1
             '変数の開始時刻を終了し初期値に戻す
-            a = 0
+            lngTapStart = 0
         End If
 
     End Sub
@@ -307,22 +307,22 @@ Public Class Form1
     End Sub
     Private Sub PictPacemaker_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictPacemaker.Click
         Dim iTrackCount As Integer
-        Dim db As SQLiteCommand
+        Dim cmd As SQLiteCommand
         Dim conn As SQLiteConnection
         Dim iTunesApp As iTunesLib.iTunesApp
         Dim Track As iTunesLib.IITTrack
         Dim StriTunesArtistName2 As String
         Dim playlist As Object
         Dim plName As String
-        Dim plAlrtm As Object
+        Dim plArtistTracks As Object
         Dim StrComputerName As String
         Dim MyCsvString As String
         Dim reader As SQLiteDataReader
         Dim StrFTPFile As String
         Dim CsvFile As String
         Dim WC As System.Net.WebClient
-        Dim WavFile1 As String
-        Dim WavFile2 As String
+        Dim PacemakerDbFile1 As String
+        Dim PacemakerDbFile2 As String
         Dim RecStriTunesArtistName2() As String
         Dim RecStriTunesCol2() As String
         Dim RecStriTunesTrName2() As String
@@ -334,8 +334,8 @@ Public Class Form1
         Dim UserName As String = System.Environment.UserName.ToString
 
         'PacemakerのDBファイルのパス
-        WavFile1 = "C:\Documents and Settings\" & UserName & "\Application Data\Tonium\Pacemaker\music.db"
-        WavFile2 = "C:\Users\" & UserName & "\AppData\Roaming\Tonium\Pacemaker\music.db"
+        PacemakerDbFile1 = "C:\Documents and Settings\" & UserName & "\Application Data\Tonium\Pacemaker\music.db"
+        PacemakerDbFile2 = "C:\Users\" & UserName & "\AppData\Roaming\Tonium\Pacemaker\music.db"
         destBackup = "C:\temp\music_pacemaker.db"
 
         MyCsvString = "" 'CSVファイル格納用変数
@@ -344,7 +344,7 @@ Public Class Form1
         StrComputerName = System.Environment.MachineName
 
 
-        If System.IO.File.Exists(WavFile1) <> True AndAlso System.IO.File.Exists(WavFile2) <> True Then
+        If System.IO.File.Exists(PacemakerDbFile1) <> True AndAlso System.IO.File.Exists(PacemakerDbFile2) <> True Then
             'PacemakerのDBがなかった場合の処理
             MsgBox("error1 Pacemaker Editorが確認できません。")
             ProgressBar1.Visible = False
@@ -355,21 +355,21 @@ Public Class Form1
 
         'tempフォルダがなければ作成する（'/' はWindowsでもMonoのIOMAPでも同じフォルダを指す）
         System.IO.Directory.CreateDirectory("C:/temp")
-        If System.IO.File.Exists(WavFile1) Then
-            System.IO.File.Copy(WavFile1, destBackup, True)
+        If System.IO.File.Exists(PacemakerDbFile1) Then
+            System.IO.File.Copy(PacemakerDbFile1, destBackup, True)
         Else
-            System.IO.File.Copy(WavFile2, destBackup, True)
+            System.IO.File.Copy(PacemakerDbFile2, destBackup, True)
         End If
 
         'データベース接続の実行
         conn = New SQLiteConnection("Version=3;Data Source=" & destBackup & ";New=false;Compress=false;")
         conn.Open()
-        db = New SQLiteCommand()
-        db = conn.CreateCommand()
+        cmd = New SQLiteCommand()
+        cmd = conn.CreateCommand()
 
-        db.CommandText = "SELECT * FROM tracks"
+        cmd.CommandText = "SELECT * FROM tracks"
 
-        reader = db.ExecuteReader()
+        reader = cmd.ExecuteReader()
 
         ReDim RecStriTunesArtistName2(50000)
         ReDim RecStriTunesCol2(50000)
@@ -432,13 +432,13 @@ Public Class Form1
 
                 playlist = iTunesApp.LibraryPlaylist
                 If playlist Is Nothing Then
-                    plAlrtm = Nothing
+                    plArtistTracks = Nothing
                 Else
-                    plAlrtm = playlist.Search(StriTunesArtistName2, ITPlaylistSearchField.ITPlaylistSearchFieldArtists)
+                    plArtistTracks = playlist.Search(StriTunesArtistName2, ITPlaylistSearchField.ITPlaylistSearchFieldArtists)
                 End If
 
-                If Not plAlrtm Is Nothing Then
-                    For Each Track In plAlrtm
+                If Not plArtistTracks Is Nothing Then
+                    For Each Track In plArtistTracks
 
                         '同じアルバム名かつタイトルなら
                         If Track.Album = RecStriTunesAlbumName2(i) Then
@@ -508,7 +508,7 @@ Public Class Form1
 
         'データ開放
         Track = Nothing
-        plAlrtm = Nothing
+        plArtistTracks = Nothing
         playlist = Nothing
         iTunesApp = Nothing
 
