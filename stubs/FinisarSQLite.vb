@@ -32,10 +32,6 @@ Namespace Finisar.SQLite
     Public Class SQLiteCommand
         Private ReadOnly command As Global.Mono.Data.Sqlite.SqliteCommand
 
-        Public Sub New()
-            Me.New(New Global.Mono.Data.Sqlite.SqliteCommand())
-        End Sub
-
         Friend Sub New(ByVal command As Global.Mono.Data.Sqlite.SqliteCommand)
             Me.command = command
         End Sub

@@ -102,15 +102,13 @@ Public Class Form1
     End Sub
 
     Public Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim MyCurDirectory As String
-        AvBpm = "0"
-        CheckId = "0"
-        BpmId = "0"
+        AvBpm = 0
+        CheckId = 0
+        BpmId = 0
         BtnSetBpm.Enabled = False
         WaitFlag = 1
         rc = ""
         KMax = 10000
-        MyCurDirectory = AppDomain.CurrentDomain.BaseDirectory
 
         ProgressBar1.Visible = False
 
@@ -118,18 +116,15 @@ Public Class Form1
     End Sub
     Private Sub CreateMyShortCutFreeName(ByVal MyTargetPath As String, ByVal MotoFile As String, ByVal ShortcutName As String)
         Dim created As IWshRuntimeLibrary.WshShortcut
-        Dim MyFolder As String
-        MyFolder = MyTargetPath
-        Dim LinkPath As String = MyFolder & "\" & ShortcutName & ".lnk"
+        Dim LinkPath As String = MyTargetPath & "\" & ShortcutName & ".lnk"
         Dim wsh As New IWshRuntimeLibrary.WshShell
         created = wsh.CreateShortcut(LinkPath)
         created.TargetPath = MotoFile
         created.IconLocation = MotoFile & ", 0"
         created.Description = ShortcutName
-        created.WorkingDirectory = MyFolder
+        created.WorkingDirectory = MyTargetPath
 
         created.Save()
-        Return
 
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -158,7 +153,7 @@ Public Class Form1
             '計測開始
             fTimeCount()
 
-            CheckId = "1"
+            CheckId = 1
         Else
 
             'タイマーの宣言
@@ -166,7 +161,7 @@ Public Class Form1
 
             '計測開始
             fTimeCount()
-            CheckId = "1"
+            CheckId = 1
 
         End If
         If TxtNowBPM.Text = "0" Then
@@ -331,7 +326,7 @@ Public Class Form1
         Dim destBackup As String
         PictPacemaker.Enabled = False
         ProgressBar1.Visible = True
-        Dim UserName As String = System.Environment.UserName.ToString
+        Dim UserName As String = System.Environment.UserName
 
         'PacemakerのDBファイルのパス
         PacemakerDbFile1 = "C:\Documents and Settings\" & UserName & "\Application Data\Tonium\Pacemaker\music.db"
@@ -364,7 +359,6 @@ Public Class Form1
         'データベース接続の実行
         conn = New SQLiteConnection("Version=3;Data Source=" & destBackup & ";New=false;Compress=false;")
         conn.Open()
-        cmd = New SQLiteCommand()
         cmd = conn.CreateCommand()
 
         cmd.CommandText = "SELECT * FROM tracks"
@@ -488,7 +482,6 @@ Public Class Form1
 
 
 
-        playlist = iTunesApp.LibraryPlaylist.Name
         plName = iTunesApp.LibraryPlaylist.Name
 
 
