@@ -112,49 +112,47 @@ Public Class Form2
 
 
     Private Sub ReadIni()
-        Dim lng As Int32
         Dim sb As New StringBuilder()
         ' The capacity is passed as nSize, so longer stored values come back cut to fit.
         sb.Capacity = 256
 
         myLeft = GetPrivateProfileInt("Person", "Text", 0, iniFileName)
         ' These are read as text, so leading zeros stay; an absent key gives the default "0".
-        lng = GetPrivateProfileString("Person", "PostMain", "0", sb, sb.Capacity, iniFileName)
+        GetPrivateProfileString("Person", "PostMain", "0", sb, sb.Capacity, iniFileName)
         StrPostMain = sb.ToString()
-        lng = GetPrivateProfileString("Person", "PostSub", "0", sb, sb.Capacity, iniFileName)
+        GetPrivateProfileString("Person", "PostSub", "0", sb, sb.Capacity, iniFileName)
         StrPostSub = sb.ToString()
-        lng = GetPrivateProfileString("Person", "Year", "0", sb, sb.Capacity, iniFileName)
+        GetPrivateProfileString("Person", "Year", "0", sb, sb.Capacity, iniFileName)
         StrYear = sb.ToString()
-        lng = GetPrivateProfileString("Person", "Month", "0", sb, sb.Capacity, iniFileName)
+        GetPrivateProfileString("Person", "Month", "0", sb, sb.Capacity, iniFileName)
         StrMonth = sb.ToString()
-        lng = GetPrivateProfileString("Person", "Day", "0", sb, sb.Capacity, iniFileName)
+        GetPrivateProfileString("Person", "Day", "0", sb, sb.Capacity, iniFileName)
         StrDay = sb.ToString()
         myHeight = GetPrivateProfileInt("System", "Ver", 0, iniFileName)
 
 
         ' An absent key gives the empty default.
-        lng = GetPrivateProfileString("Person", "MyName", "", sb, sb.Capacity, iniFileName)
+        GetPrivateProfileString("Person", "MyName", "", sb, sb.Capacity, iniFileName)
         StrMyName = sb.ToString()
 
-        lng = GetPrivateProfileString("Person", "sex", "", sb, sb.Capacity, iniFileName)
+        GetPrivateProfileString("Person", "sex", "", sb, sb.Capacity, iniFileName)
         StrMaleFemale = sb.ToString()
 
     End Sub
 
     Private Sub SaveIni()
-        Dim lng As Int32
 
 
-        lng = WritePrivateProfileString("Person", "Text", Me.Text.ToString(), iniFileName)
-        lng = WritePrivateProfileString("Person", "MyName", TxtMyName.Text.ToString(), iniFileName)
-        lng = WritePrivateProfileString("Person", "PostMain", TxtPostMain.Text.ToString(), iniFileName)
-        lng = WritePrivateProfileString("Person", "PostSub", TxtPostSub.Text.ToString(), iniFileName)
-        lng = WritePrivateProfileString("Person", "Year", TxtYear.Text.ToString(), iniFileName)
-        lng = WritePrivateProfileString("Person", "Month", TxtMonth.Text.ToString(), iniFileName)
-        lng = WritePrivateProfileString("Person", "Day", TxtDay.Text.ToString(), iniFileName)
-        lng = WritePrivateProfileString("Person", "sex", CmbSex.Text.ToString(), iniFileName)
+        WritePrivateProfileString("Person", "Text", Me.Text, iniFileName)
+        WritePrivateProfileString("Person", "MyName", TxtMyName.Text, iniFileName)
+        WritePrivateProfileString("Person", "PostMain", TxtPostMain.Text, iniFileName)
+        WritePrivateProfileString("Person", "PostSub", TxtPostSub.Text, iniFileName)
+        WritePrivateProfileString("Person", "Year", TxtYear.Text, iniFileName)
+        WritePrivateProfileString("Person", "Month", TxtMonth.Text, iniFileName)
+        WritePrivateProfileString("Person", "Day", TxtDay.Text, iniFileName)
+        WritePrivateProfileString("Person", "sex", CmbSex.Text, iniFileName)
 
-        lng = WritePrivateProfileString("System", "Ver", Me.Height, iniFileName)
+        WritePrivateProfileString("System", "Ver", Me.Height, iniFileName)
     End Sub
 
 
