@@ -23,13 +23,11 @@ namespace BellaVia
 		private IConnectionPoint m_ConnectionPoint;
 		private void Init()
 		{
-			IConnectionPoint connectionPoint = null;
 			// The connection point is looked up by this event interface IID; a container without
 			// it leaves the point unset, so every later Advise or Unadvise depends on this lookup
 			// succeeding.
-			Guid gUID = new Guid(new byte[] { 203, 92, 127, 76, 240, 228, 113, 68, 128, 70, 18, 140, 9, 138, 61, 113 });
-			this.m_ConnectionPointContainer.FindConnectionPoint(ref gUID, out connectionPoint);
-			this.m_ConnectionPoint = (IConnectionPoint)connectionPoint;
+			Guid iid = new Guid(new byte[] { 203, 92, 127, 76, 240, 228, 113, 68, 128, 70, 18, 140, 9, 138, 61, 113 });
+			this.m_ConnectionPointContainer.FindConnectionPoint(ref iid, out this.m_ConnectionPoint);
 			// The list starts empty each time Init runs, so sinks advised before a repeated Init
 			// would no longer be tracked.
 			this.m_aEventSinkHelpers = new ArrayList();
